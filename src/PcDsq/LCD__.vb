@@ -1,0 +1,11 @@
+Namespace PcDsq
+Public Class LCD数字
+
+    ''' <summary>
+    ''' Timer1 starts enabled in the designer and raises this every 1000 ms.
+    ''' </summary>
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+
+    End Sub
+End Class
+End Namespace
