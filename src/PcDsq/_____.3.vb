@@ -175,6 +175,11 @@ Public Class 程序辅助类
         End If
     End Function
     Public Shared Sub 设置窗口皮肤(ByVal FormName As Control)
+        Try
+            FormName.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", VelraTix.程序.读INI("系统配置", "窗口皮肤", "", 配置文件路径)))
+        Catch ex As Exception
+
+        End Try
     End Sub
     Public Shared Sub 生成配置文件(ByVal 程序当前目录 As String)
         Dim 配置文件路径 As String

@@ -25,7 +25,7 @@ Public Class 密码设置窗口
         If 原名称 = "" And 原密码 = "" Then
             框架1.Enabled = False
         End If
-        Me.BackgroundImage = Bitmap.FromFile(Application.StartupPath & "\背景\" & 读INI("系统配置", "窗口皮肤", "", 配置文件路径))
+        Me.BackgroundImage = Bitmap.FromFile(IO.Path.Combine(Application.StartupPath, "背景", 读INI("系统配置", "窗口皮肤", "", 配置文件路径)))
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 确定按钮.Click

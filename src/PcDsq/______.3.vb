@@ -47,11 +47,11 @@ Public Class 皮肤设置窗口
     Public Shared Sub 设置窗口皮肤()
         Try
             Dim Bkjpg As String = VelraTix.程序.读INI("系统配置", "窗口皮肤", "", 系统配置模块.配置文件路径)
-            主窗口.BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & Bkjpg)
-            登录窗口.BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & Bkjpg)
-            软件设置窗口.BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & Bkjpg)
-            密码设置窗口.BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & Bkjpg)
-            修改命令窗口.BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & Bkjpg)
+            主窗口.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", Bkjpg))
+            登录窗口.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", Bkjpg))
+            软件设置窗口.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", Bkjpg))
+            密码设置窗口.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", Bkjpg))
+            修改命令窗口.BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", Bkjpg))
 
         Catch ex As Exception
 

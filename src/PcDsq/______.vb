@@ -22,7 +22,7 @@ Public Class 修改命令窗口
             新命令文本框.Text = "例如：" & "RunPCSC"
             新命令文本框.Focus()
         End If
-        BackgroundImage = Image.FromFile(Application.StartupPath & "\背景\" & VelraTix.程序.读INI("系统配置", "窗口皮肤", "", 配置文件路径))
+        BackgroundImage = Image.FromFile(IO.Path.Combine(Application.StartupPath, "背景", VelraTix.程序.读INI("系统配置", "窗口皮肤", "", 配置文件路径)))
     End Sub
 
     Private Sub 确定按钮_Click(sender As Object, e As EventArgs) Handles 确定按钮.Click
@@ -70,7 +70,7 @@ Public Class 修改命令窗口
         Close()
     End Sub
 
-    Private Sub TextBox1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles 新命令文本框.TextBox.KeyPress
         KeyAscii = Asc(e.KeyChar)
         If (KeyAscii < 65 Or (KeyAscii > 90 And KeyAscii < 97) _
             Or KeyAscii > 122) And KeyAscii <> 8 Then e.Handled = True

@@ -5,7 +5,7 @@ Public Class QQ相关
     ''' Hands the URL to the shell, so the default handler for http links opens the chat page.
     ''' </summary>
     Public Shared Sub 弹出临时聊天窗口(ByVal QQ号码 As String)
-        Call ShellExecute(0, "Open", "http://wpa.qq.com/msgrd?v=3&uin=" & QQ号码 & "&site=qq&menu=yes", Nothing, Nothing, 5)
+        Call ShellExecute(0, "Open", "http://wpa.qq.com/msgrd?v=3&uin=" & QQ号码 & "&site=qq&menu=yes", "", "", 5)
     End Sub
 End Class
 End Namespace

@@ -7,6 +7,9 @@ Namespace VelraTix
 Public Class 字体
 
 #Region "字体显示"
+    Private Shared fontbytes As Byte()
+    Private Shared fontptr As IntPtr
+
     Public Shared Function 读取指定字体文件(ByVal 字体文件路径 As String, ByVal 字体大小 As Integer, Optional ByVal 字体样式 As FontStyle = FontStyle.Regular, Optional ByVal 字号单位 As GraphicsUnit = GraphicsUnit.Point) As Font
         Try
             Dim pfc As New PrivateFontCollection()

@@ -427,6 +427,8 @@ Public Class 系统
 
 #Region "时间操作"
 #Region "语音报时"
+    Private Shared sfksbs As Boolean
+
     Public Shared Sub 语音报时()
         ' sfksbs marks an announcement in progress, and a call made while it is True is ignored.
         ' PlayTime clears it on both of its exit paths.
@@ -519,6 +521,7 @@ Public Class 系统
     ''' shared field. It is only overwritten when no reading is in progress.
     ''' </summary>
     Private Shared baoshu As String
+    Private Shared sfksbshu As Boolean
 
     Public Shared Sub 语音报数(ByVal shu As String)
         ' sfksbshu blocks a second reading while one is playing. PlayNum clears it at the 结束

@@ -22,5 +22,12 @@ Public Class DSTextBoxDesigner
 
     Private ReadOnly FilterAttributes() As String = New String() {"AutoValidate", "AutoScaleDimensions", "BindingContext", "CurrentAutoScaleDimensions", "AutoScroll", "AutoScrollMargin", "AutoScrollPosition", "AutoScrollMinSize", "DockPadding", "AllowDrop", "AutoScrollOffset", "BackColor", "CausesValidation", "Margin", "MaximumSize", "MinimumSize", "TabIndex", "TabStop", "UseWaitCursor", "PreferredSize", "Padding", "AutoSize", "AutoSizeMode", "BorderStyle", "Modifiers", "RightToLeft", "AccessibleDescription", "AccessibleName", "FlatStyle", "AccessibleRole"}
 
+    Protected Overrides Sub PreFilterProperties(ByVal properties As IDictionary)
+        MyBase.PreFilterProperties(properties)
+        For Each 属性 As String In FilterAttributes
+            properties.Remove(属性)
+        Next
+    End Sub
+
 End Class
 End Namespace

@@ -23,13 +23,13 @@ Public Class 小软键盘
     ''' negative value matches neither branch in 获取字符, so every character key is ignored.
     ''' </summary>
     Public zfcd As Integer                       '字符串长度
-    Private str1() As String                     '下标字符
+    Private str1(3) As String                    '下标字符
     ''' <summary>
     ''' Only rows 0 and 1 have shifted symbols. The letter rows change case through ToUpper and
     ''' ToLower instead.
     ''' </summary>
-    Private str2() As String                     '上标字符
-    Private 按键状态 As Microsoft.VisualBasic.Devices.Keyboard
+    Private str2(3) As String                    '上标字符
+    Private 按键状态 As New Microsoft.VisualBasic.Devices.Keyboard
 
     Private Sub 小软键盘_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         VelraTix.窗体.鼠标任意位置拖动窗体(Me, True)
