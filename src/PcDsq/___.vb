@@ -72,6 +72,7 @@ Public Class 换皮肤
             .AddLine(Me.Width, -1, Me.Width, Me.Height)
             .AddLine(Me.Width, Me.Height, -1, Me.Height)
             .AddLine(-1, Me.Height, -1, -1)
+            .CloseFigure()
         End With
         Return g
     End Function

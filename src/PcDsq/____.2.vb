@@ -78,6 +78,7 @@ Public Class 设置按钮
             .AddLine(Me.Width, -1, Me.Width, Me.Height)
             .AddLine(Me.Width, Me.Height, -1, Me.Height)
             .AddLine(-1, Me.Height, -1, -1)
+            .CloseFigure()
         End With
         Return g
     End Function

@@ -35,6 +35,7 @@ Public Class 关闭按钮
             .AddLine(Me.Width, 3, Me.Width, Me.Height)
             .AddLine(Me.Width, Me.Height, -1, Me.Height)
             .AddLine(-1, Me.Height, -1, -1)
+            .CloseFigure()
         End With
         Return g
     End Function

@@ -77,6 +77,7 @@ Public Class 最小化按钮
             .AddLine(Me.Width, -1, Me.Width, Me.Height)
             .AddLine(Me.Width, Me.Height, -1, Me.Height)
             .AddLine(-1, Me.Height, -1, -1)
+            .CloseFigure()
         End With
         Return gp
 

@@ -80,6 +80,7 @@ Public Class 最大化按钮
             .AddLine(Me.Width, -1, Me.Width, Me.Height)
             .AddLine(Me.Width, Me.Height, -1, Me.Height)
             .AddLine(-1, Me.Height, -1, -1)
+            .CloseFigure()
         End With
         Return gp
 

@@ -356,6 +356,7 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
                 .AddLine(xy, ct.Height, 0, ct.Height - xy)    '左下直线         
                 .AddLine(0, ct.Height - xy, 0, xy)    '左边直线       
                 .AddLine(0, xy, xy, 0)    '左上直线      
+                .CloseFigure()    ' libgdiplus clips to nothing with an open figure
             End With
             Return RoundingPath
         Catch ex As Exception
