@@ -18,28 +18,38 @@ extern MonoMethod *mono_method_desc_search_in_image(MonoMethodDesc *, MonoImage 
 extern void mono_method_desc_free(MonoMethodDesc *);
 extern MonoObject *mono_runtime_invoke(MonoMethod *, void *, void **, MonoObject **);
 extern void *mono_object_unbox(MonoObject *);
+extern void *mono_threads_enter_gc_unsafe_region(void **);
+extern void mono_threads_exit_gc_unsafe_region(void *, void **);
 
-static int64_t call(const char *name, void **args)
+static MonoMethod *find(MonoDomain *domain, const char *name)
 {
-    MonoDomain *domain = mono_domain_get();
-    if (!domain) domain = mono_get_root_domain();
-    mono_thread_attach(domain);
     Dl_info info;
     char path[4096], desc[256];
-    dladdr((void *)call, &info);
+    dladdr((void *)find, &info);
     snprintf(path, sizeof path, "%s", info.dli_fname);
     char *slash = strrchr(path, '/');
     snprintf(slash ? slash + 1 : path, sizeof path - (slash ? slash + 1 - path : 0), "WindowsHost.dll");
     MonoAssembly *assembly = mono_domain_assembly_open(domain, path);
-    if (!assembly) return 0;
+    if (!assembly) return NULL;
     snprintf(desc, sizeof desc, "WindowsHost.Win32:%s", name);
     MonoMethodDesc *d = mono_method_desc_new(desc, 1);
     MonoMethod *m = mono_method_desc_search_in_image(d, mono_assembly_get_image(assembly));
     mono_method_desc_free(d);
-    if (!m) return 0;
-    MonoObject *exc = NULL;
-    MonoObject *r = mono_runtime_invoke(m, NULL, args, &exc);
-    return r && !exc ? *(int32_t *)mono_object_unbox(r) : 0;
+    return m;
+}
+
+/* The P/Invoke left the thread in GC-safe mode: it must enter GC-unsafe mode to call managed code. */
+static int64_t call(const char *name, void **args)
+{
+    void *stack;
+    MonoDomain *domain = mono_domain_get();
+    if (!domain) { domain = mono_get_root_domain(); mono_thread_attach(domain); }
+    void *cookie = mono_threads_enter_gc_unsafe_region(&stack);
+    MonoMethod *m = find(domain, name);
+    MonoObject *exc = NULL, *r = m ? mono_runtime_invoke(m, NULL, args, &exc) : NULL;
+    int64_t result = r && !exc ? *(int32_t *)mono_object_unbox(r) : 0;
+    mono_threads_exit_gc_unsafe_region(cookie, &stack);
+    return result;
 }
 
 /* user32 */
