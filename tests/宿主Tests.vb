@@ -45,6 +45,35 @@ Public Class 宿主Tests
     End Sub
 
     <Fact>
+    Public Sub 注销重启睡眠锁定()
+        Dim 说 As String = 输出(Sub()
+                                   系统.注销(False, 0, 0)
+                                   系统.重启(False, 0, 0)
+                               End Sub)
+        Assert.Contains("ExitWindowsEx flags=&H4 ", 说)
+        Assert.Contains("ExitWindowsEx flags=&H6 ", 说)
+        ' A rundll32.exe of the test's own, first on the PATH, writes down what it was asked.
+        Dim 目录 As String = IO.Path.Combine(IO.Path.GetTempPath(), "rundll" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(目录)
+        Dim 记录 As String = IO.Path.Combine(目录, "记录")
+        IO.File.WriteAllText(IO.Path.Combine(目录, "rundll32.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & 记录 & "'" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(目录, "rundll32.exe")).WaitForExit()
+        Dim 原路径 As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", 目录 & ":" & 原路径)
+        Try
+            系统.睡眠(False, 0, 0)
+            系统.锁定(False, 0, 0)
+            Dim 止 As Date = Now.AddSeconds(5)
+            Do Until (IO.File.Exists(记录) AndAlso IO.File.ReadAllLines(记录).Length = 2) Or Now > 止
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.Equal({"powrprof.dll,SetSuspendState Hibernate", "user32.dll,LockWorkStation"}, IO.File.ReadAllLines(记录).OrderBy(Function(l) l))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", 原路径)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 在父窗口中间_移动前台窗口()
         Dim 窗口 As Form = 前台窗口(New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Size = New Size(200, 100)})
         窗体.在父窗口中间(100, 500, 100, 300)

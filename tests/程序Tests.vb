@@ -50,6 +50,10 @@ Public Class 程序Tests
         Assert.Equal(ChrW(9679), 框.TextBox.PasswordChar)
         框.Text = Nothing
         Assert.Equal("", 框.Text)
+        Dim 属性 As New Hashtable From {{"BackColor", 1}, {"TabIndex", 2}, {"Text", 3}}
+        GetType(DSTextBoxDesigner).GetMethod("PreFilterProperties", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New DSTextBoxDesigner, {属性})
+        Assert.True(属性.ContainsKey("Text"))
+        Assert.False(属性.ContainsKey("BackColor") Or 属性.ContainsKey("TabIndex"))
         窗口.Dispose()
     End Sub
 End Class

@@ -195,6 +195,8 @@ Public Class 程序窗口Tests
         单击(主.最小化按钮1)
         Assert.Equal(FormWindowState.Minimized, 主.WindowState)
         主.Show()
+        ' The drag from MouseDown goes to the host, which has no move loop to show here.
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(主, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
         单击(主.关闭按钮1)
         Assert.True(主.IsDisposed)
         窗口.皮肤设置窗口.Close()
