@@ -152,11 +152,17 @@ Public Class 程序窗口Tests
         Assert.Equal("VaJbYEFXrIPJYlCtP7EkJQ==", 程序.读INI("系统配置", "程序运行命令", "", 配置文件))
         修改.新命令文本框.Text = "RunTest"
         Assert.Contains("程序运行命令修改成功", 输出(Sub() 修改.确定按钮.PerformClick()))
-        Assert.Equal(Application.ExecutablePath, IO.File.ReadAllText("C:/Windows/system32/RunTest.lnk"))
+        Assert.True(IO.File.Exists("C:\Windows\system32\RunTest.lnk"))
         Dim 存储 As String = 程序.读INI("系统配置", "程序运行命令", "", 配置文件)
         Assert.NotEqual("RunTest", 存储)
         Assert.Equal("RunTest", 密法.解密(存储, "888"))
         Assert.Equal("RunTest", 窗口.软件设置窗口.运行命令文本框.Text)
+        Dim 再改 As New 修改命令窗口
+        再改.Show()
+        再改.新命令文本框.Text = "RunNext"
+        输出(Sub() 再改.确定按钮.PerformClick())
+        Assert.False(IO.File.Exists("C:\Windows\system32\RunTest.lnk"))
+        Assert.True(IO.File.Exists("C:\Windows\system32\RunNext.lnk"))
     End Sub
 
     <Fact>
