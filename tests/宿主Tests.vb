@@ -28,6 +28,7 @@ Public Class 宿主Tests
     Public Sub 登录窗口的屏幕键盘_输入密码框()
         Dim 窗口 As PcDsq.登录窗口 = 前台窗口(New PcDsq.登录窗口)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(窗口.Lbl3, {EventArgs.Empty})
+        等待(100)
         Dim 键盘 As 大软键盘 = Application.OpenForms.OfType(Of 大软键盘)().Single()
         Assert.Equal(16, 键盘.zfcd)
         键盘.Btn30.PerformClick()

@@ -33,11 +33,12 @@ Namespace WindowsHost
         End Function
 
         ''' <summary>
-        ''' Without a window manager Mono knows no active form, so the form holding the focus stands in.
+        ''' Without a window manager Mono knows no active form, so the newest form that is modal or
+        ''' holds the focus stands in.
         ''' </summary>
         Public Shared Function GetForegroundWindow() As Integer
             Dim f As Form = Form.ActiveForm
-            If f Is Nothing Then f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.ContainsFocus)
+            If f Is Nothing Then f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Modal OrElse o.ContainsFocus)
             Return If(f Is Nothing, 0, f.Handle.ToInt32())
         End Function
 

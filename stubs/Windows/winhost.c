@@ -63,7 +63,6 @@ int GetWindowTextA(intptr_t hwnd, char *buf, int cch)
 int GetClassNameA(int h, char *buf, int n) { void *a[] = {&h, &buf, &n}; return call("GetClassName(int,intptr,int)", a); }
 int SendMessageA(intptr_t hwnd, int msg, int wparam, char *lparam)
 { int h = hwnd; void *a[] = {&h, &msg, &lparam}; return call("SendMessage(int,int,intptr)", a); }
-int SendMessage(intptr_t hwnd, int msg, int wparam, char *lparam) { return SendMessageA(hwnd, msg, wparam, lparam); }
 int GetWindowLongA(int h, int index) { void *a[] = {&h, &index}; return call("GetWindowLong(int,int)", a); }
 int SetWindowLongA(int h, int index, int value) { void *a[] = {&h, &index, &value}; return call("SetWindowLong(int,int,int)", a); }
 int SetWindowRgn(int h, int rgn, int redraw) { void *a[] = {&h, &rgn}; return call("SetWindowRgn(int,int)", a); }
