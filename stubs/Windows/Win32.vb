@@ -24,7 +24,7 @@ Namespace WindowsHost
             Return False
         End Function
 
-        Public Shared Sub Report(ByVal text As String)
+        Private Shared Sub Report(ByVal text As String)
             Console.WriteLine("[Windows stand-in] " & text)
         End Sub
 
