@@ -6,11 +6,9 @@ Imports VelraTix
 Public Class 库Tests
     Private Const 非公开 As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
 
-    Private Shared Function 字段(ByVal 对象 As Object, ByVal 名称 As String) As Object
-        Dim 类型 As Type = If(TypeOf 对象 Is Type, 对象, 对象.GetType())
-        Dim 属性 As Reflection.PropertyInfo = 类型.GetProperty(名称, 非公开)
-        If 属性 IsNot Nothing Then Return 属性.GetValue(If(TypeOf 对象 Is Type, Nothing, 对象))
-        Return 类型.GetField(名称, 非公开).GetValue(If(TypeOf 对象 Is Type, Nothing, 对象))
+    Private Shared Function 字段(ByVal 名称 As String) As Object
+        Dim 属性 As Reflection.PropertyInfo = GetType(系统).GetProperty(名称, 非公开)
+        Return If(属性 IsNot Nothing, 属性.GetValue(Nothing), GetType(系统).GetField(名称, 非公开).GetValue(Nothing))
     End Function
 
     Private Shared Sub 调用(ByVal 对象 As Object, ByVal 名称 As String, ParamArray 参数 As Object())
@@ -49,16 +47,16 @@ Public Class 库Tests
     Public Sub 语音报时与报数_一次一个()
         系统.语音报数("105")
         系统.语音报数("7")
-        Assert.Equal("105", 字段(GetType(系统), "baoshu"))
-        Assert.True(字段(GetType(系统), "sfksbshu"))
+        Assert.Equal("105", 字段("baoshu"))
+        Assert.True(字段("sfksbshu"))
         系统.语音报时()
-        Assert.True(字段(GetType(系统), "sfksbs"))
+        Assert.True(字段("sfksbs"))
         Dim 止 As Date = Now.AddSeconds(15)
-        Do While (字段(GetType(系统), "sfksbs") Or 字段(GetType(系统), "sfksbshu")) And Now < 止
+        Do While (字段("sfksbs") Or 字段("sfksbshu")) And Now < 止
             Threading.Thread.Sleep(100)
         Loop
-        Assert.False(字段(GetType(系统), "sfksbs"))
-        Assert.False(字段(GetType(系统), "sfksbshu"))
+        Assert.False(字段("sfksbs"))
+        Assert.False(字段("sfksbshu"))
     End Sub
 
     <Fact>
@@ -67,9 +65,9 @@ Public Class 库Tests
         系统.播放当声(True, 1)
         系统.播放咚声(True, 1)
         Dim 时钟 As String() = {"滴滴声时钟", "当声时钟", "咚声时钟"}
-        Assert.All(时钟, Sub(n) Assert.True(DirectCast(字段(GetType(系统), n), Timer).Enabled))
+        Assert.All(时钟, Sub(n) Assert.True(DirectCast(字段(n), Timer).Enabled))
         等待(2800)
-        Assert.All(时钟, Sub(n) Assert.False(DirectCast(字段(GetType(系统), n), Timer).Enabled))
+        Assert.All(时钟, Sub(n) Assert.False(DirectCast(字段(n), Timer).Enabled))
     End Sub
 
     <Fact>
