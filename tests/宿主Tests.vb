@@ -4,6 +4,9 @@ Imports VelraTix
 ''' Jobs that reach Windows, here through the stand-ins in stubs/.
 ''' </summary>
 Public Class 宿主Tests
+    Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function dup2 Lib "libc" (ByVal fd As Integer, ByVal fd2 As Integer) As Integer
+
     <Fact>
     Public Sub 小软键盘_输入删除与长度()
         Dim 窗口 As Form = 前台窗口()
@@ -53,25 +56,24 @@ Public Class 宿主Tests
                                End Sub)
         Assert.Contains("ExitWindowsEx flags=&H4 ", 说)
         Assert.Contains("ExitWindowsEx flags=&H6 ", 说)
-        ' A rundll32.exe of the test's own, first on the PATH, writes down what it was asked.
-        Dim 目录 As String = IO.Path.Combine(IO.Path.GetTempPath(), "rundll" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(目录)
-        Dim 记录 As String = IO.Path.Combine(目录, "记录")
-        IO.File.WriteAllText(IO.Path.Combine(目录, "rundll32.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & 记录 & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(目录, "rundll32.exe")).WaitForExit()
-        Dim 原路径 As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", 目录 & ":" & 原路径)
+        ' The project's rundll32.exe (stubs/bin, first on the PATH) prints to the standard output it
+        ' inherits: here a file for a while.
+        Dim 记录 As String = IO.Path.GetTempFileName()
+        Dim 原输出 As Integer = dup(1)
+        Using 文件 As New IO.FileStream(记录, IO.FileMode.Append)
+            dup2(文件.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+        End Using
         Try
             系统.睡眠(False, 0, 0)
             系统.锁定(False, 0, 0)
             Dim 止 As Date = Now.AddSeconds(5)
-            Do Until (IO.File.Exists(记录) AndAlso IO.File.ReadAllLines(记录).Length = 2) Or Now > 止
+            Do Until IO.File.ReadAllLines(记录).Length = 2 Or Now > 止
                 Threading.Thread.Sleep(50)
             Loop
-            Assert.Equal({"powrprof.dll,SetSuspendState Hibernate", "user32.dll,LockWorkStation"}, IO.File.ReadAllLines(记录).OrderBy(Function(l) l))
         Finally
-            Environment.SetEnvironmentVariable("PATH", 原路径)
+            dup2(原输出, 1)
         End Try
+        Assert.Equal({"[Windows stand-in] rundll32 powrprof.dll,SetSuspendState Hibernate", "[Windows stand-in] rundll32 user32.dll,LockWorkStation"}, IO.File.ReadAllLines(记录).OrderBy(Function(l) l))
     End Sub
 
     <Fact>
