@@ -201,12 +201,25 @@ Public Class 程序窗口Tests
         单击(主.最小化按钮1)
         Assert.Equal(FormWindowState.Minimized, 主.WindowState)
         主.Show()
-        ' The drag from MouseDown goes to the host, which has no move loop to show here.
+        ' With no button held, the drag from MouseDown ends at once.
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(主, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
         单击(主.关闭按钮1)
         Assert.True(主.IsDisposed)
         窗口.皮肤设置窗口.Close()
         窗口.软件设置窗口.Close()
+    End Sub
+
+    <Fact>
+    Public Sub 主窗口_按住拖动()
+        Dim 主 As New 主窗口
+        主.Show()
+        等待(300)
+        Dim 起 As Point = 主.Location
+        ' A press on the empty area between the title and the date, a move by 80,50, a release.
+        Process.Start("xdotool", String.Format("mousemove {0} {1} mousedown 1 sleep 0.3 mousemove {2} {3} sleep 0.3 mouseup 1", 起.X + 240, 起.Y + 40, 起.X + 320, 起.Y + 90))
+        等待(1500)
+        Assert.Equal(New Point(起.X + 80, 起.Y + 50), 主.Location)
+        主.Close()
     End Sub
 
     <Fact>

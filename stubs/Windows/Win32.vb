@@ -87,11 +87,25 @@ Namespace WindowsHost
             Return If(c Is Nothing, 0, WriteText(c.GetType().Name & ChrW(0), buffer, size))
         End Function
 
-        Public Shared Function SendMessage(ByVal h As Integer, ByVal msg As Integer, ByVal lParam As IntPtr) As Integer
+        Public Shared Function SendMessage(ByVal h As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Integer
             Dim c As Control = Window(h)
             If c IsNot Nothing And msg = &HC Then c.Text = Marshal.PtrToStringAnsi(lParam) ' WM_SETTEXT
+            If c IsNot Nothing And msg = &H112 And wParam = &HF012 Then MoveWithMouse(c) ' WM_SYSCOMMAND, SC_MOVE | HTCAPTION
             Return 1
         End Function
+
+        ''' <summary>
+        ''' Windows' move loop: while the left button is held, the window or control follows the mouse.
+        ''' </summary>
+        Private Shared Sub MoveWithMouse(ByVal c As Control)
+            Dim start As Point = Control.MousePosition, origin As Point = c.Location
+            Do While (Control.MouseButtons And MouseButtons.Left) <> 0
+                Dim p As Point = Control.MousePosition
+                c.Location = New Point(origin.X + p.X - start.X, origin.Y + p.Y - start.Y)
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+        End Sub
 
         Public Shared Function GetWindowLong(ByVal h As Integer, ByVal index As Integer) As Integer
             Dim value As Integer

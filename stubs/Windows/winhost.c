@@ -62,7 +62,7 @@ int GetWindowTextA(intptr_t hwnd, char *buf, int cch)
 { int h = hwnd; void *a[] = {&h, &buf, &cch}; return call("GetWindowText(int,intptr,int)", a); }
 int GetClassNameA(int h, char *buf, int n) { void *a[] = {&h, &buf, &n}; return call("GetClassName(int,intptr,int)", a); }
 int SendMessageA(intptr_t hwnd, int msg, int wparam, char *lparam)
-{ int h = hwnd; void *a[] = {&h, &msg, &lparam}; return call("SendMessage(int,int,intptr)", a); }
+{ int h = hwnd; void *a[] = {&h, &msg, &wparam, &lparam}; return call("SendMessage(int,int,int,intptr)", a); }
 int GetWindowLongA(int h, int index) { void *a[] = {&h, &index}; return call("GetWindowLong(int,int)", a); }
 int SetWindowLongA(int h, int index, int value) { void *a[] = {&h, &index, &value}; return call("SetWindowLong(int,int,int)", a); }
 int SetWindowRgn(int h, int rgn, int redraw) { void *a[] = {&h, &rgn}; return call("SetWindowRgn(int,int)", a); }
