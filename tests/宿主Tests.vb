@@ -46,6 +46,11 @@ Public Class 宿主Tests
         Dim 提醒前 As String = 输出(Sub() 系统.关机(True, 2, 0))
         Assert.DoesNotContain("ExitWindowsEx", 提醒前)
         Assert.Contains("ExitWindowsEx flags=&HC", 输出(Sub() 等待(2500)))
+        ' Under 2 s there is no whole tick to wait: the first tick acts.
+        Assert.Contains("ExitWindowsEx flags=&HC", 输出(Sub()
+                                                           系统.关机(True, 1, 0)
+                                                           等待(2500)
+                                                       End Sub))
     End Sub
 
     <Fact>
@@ -87,10 +92,10 @@ Public Class 宿主Tests
 
     <Fact>
     Public Sub 右键菜单_文件菜单()
-        右键菜单.在所有文件上("测试菜单", "notepad.exe")
+        右键菜单.在所有文件上("测试菜单", """C:\Program Files\a b.exe""")
         Dim 键 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("*\shell\测试菜单")
         Assert.Equal("测试菜单", 键.GetValue(""))
-        Assert.Equal("cmd.exe /c start notepad.exe", 键.OpenSubKey("command").GetValue(""))
+        Assert.Equal("cmd.exe /c start """" ""C:\Program Files\a b.exe""", 键.OpenSubKey("command").GetValue(""))
         右键菜单.删除文件菜单("测试菜单")
         Assert.Null(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("*\shell\测试菜单"))
     End Sub

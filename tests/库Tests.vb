@@ -100,12 +100,19 @@ Public Class 库Tests
         Dim 窗口 As Form = 前台窗口()
         Dim 框 As New TextBox With {.Text = "文字"}
         窗口.Controls.Add(框)
+        ' Off takes back what on added and keeps a tool window (&H80), and the layered style of a
+        ' form with opacity.
+        WindowsHost.Win32.SetWindowLong(窗口.Handle.ToInt32(), -20, &H80)
         窗体.鼠标穿透(窗口, True)
-        Assert.Equal(&H80020, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
+        Assert.Equal(&H800A0, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
         窗体.鼠标穿透(窗口, False)
-        Assert.Equal(0, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
+        Assert.Equal(&H80, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
+        窗口.Opacity = 0.5
+        窗体.鼠标穿透(窗口, True)
+        窗体.鼠标穿透(窗口, False)
+        Assert.Equal(&H80080, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
         窗体.设置图形窗体(窗口)
-        Assert.Equal(&H80000, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
+        Assert.Equal(&H80080, WindowsHost.Win32.GetWindowLong(窗口.Handle.ToInt32(), -20))
         ' 系统.版本 is "" here, so the watermark helpers take their error path and leave the box alone.
         窗体.设置水印文本(框, "提示")
         窗体.清除水印文本(框)
@@ -227,13 +234,20 @@ Public Class 库Tests
             Assert.Contains(Color.Red.ToArgb(), 颜色)
             Assert.True(颜色.Count > 3)
         Next
+        ' Taller than wide: the twelve o'clock mark sits on the dial's rim, 4 px inside the side.
+        Dim 高钟 As New B型时钟 With {.Size = New Size(300, 400)}
+        Dim 高图 As New Bitmap(300, 400)
+        Using g As Graphics = Graphics.FromImage(高图)
+            调用(高钟, "OnPaint", New PaintEventArgs(g, 高钟.ClientRectangle))
+        End Using
+        Assert.Equal(Color.DarkGreen.ToArgb(), 高图.GetPixel(150, 58).ToArgb())
     End Sub
 
     <Fact>
     Public Sub 右键菜单_文件夹桌面与复制路径()
         Dim 根 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
         右键菜单.在所有文件夹上("测试", "calc.exe")
-        Assert.Equal("cmd.exe /c start calc.exe", 根.OpenSubKey("Directory\shell\测试\command").GetValue(""))
+        Assert.Equal("cmd.exe /c start """" calc.exe", 根.OpenSubKey("Directory\shell\测试\command").GetValue(""))
         右键菜单.删除文件夹菜单("测试")
         Assert.Null(根.OpenSubKey("Directory\shell\测试"))
         右键菜单.添加复制文件路径()

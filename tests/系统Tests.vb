@@ -17,6 +17,7 @@ Public Class 系统Tests
         Assert.Equal("壹仟万", 系统.数字转大写("10000000", False))
         Assert.Equal("壹万亿", 系统.数字转大写("1000000000000", False))
         Assert.Equal("负贰佰零伍", 系统.数字转大写("-205", False))
+        Assert.Equal("负玖点伍", 系统.数字转大写("-9.5", False))
     End Sub
 
     <Fact>

@@ -33,11 +33,12 @@ Public Class A型时钟
         DrawFaceMeasure(PictureBox1, 4, e)
 
         '画秒针
-        Dim secPen As New Pen(New SolidBrush(Color.Black), 2)
+        Dim secPen As New Pen(Color.Black, 2)
         画布.TranslateTransform(CSng(PictureBox1.Width / 2.0), CSng(PictureBox1.Height / 2.0))
         画布.RotateTransform(6 * DateTime.Now.Second)
         画布.DrawLine(secPen, 0, 10, 0, -1 * CSng((PictureBox1.Width / 2.0) * 0.9))
         画布.FillEllipse(Brushes.Black, -3, -3, 6, 6)
+        secPen.Dispose()
     End Sub
 
     '画指针
@@ -157,6 +158,8 @@ Public Class A型时钟
 
 
         e.Graphics.FillPolygon(BrushGray, taturn2)
+        BrushRed.Dispose()
+        BrushGray.Dispose()
     End Sub
 
     '画刻度
@@ -195,6 +198,8 @@ Public Class A型时钟
             End If
             mTemp += 1
         End While
+        powder1.Dispose()
+        powder2.Dispose()
 
     End Sub
 

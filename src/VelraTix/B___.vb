@@ -56,14 +56,17 @@ Public Class B型时钟
         画布.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
         画布.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
         画布.TranslateTransform(CSng(Me.Width / 2.0), CSng(Me.Height / 2.0))
-        画布.FillEllipse(New SolidBrush(Me.m_BigBackcolor), -半径, -半径, 半径 * 2, 半径 * 2)
+        Dim 刷 As New SolidBrush(Me.m_BigBackcolor)
+        画布.FillEllipse(刷, -半径, -半径, 半径 * 2, 半径 * 2)
         '内圆
-        Dim penk As New Pen(New SolidBrush(Me.m_LitterBackcolor), 2)
+        Dim penk As New Pen(Me.m_LitterBackcolor, 2)
         画布.DrawEllipse(penk, -半径, -半径, 半径 * 2, 半径 * 2)
+        penk.Dispose()
 
         '小刻度
+        刷.Color = Me.m_LitterScalecolor
         For K As Integer = 0 To 59
-            画布.FillRectangle(New SolidBrush(Me.m_LitterScalecolor), -2, -半径, 4, 10)
+            画布.FillRectangle(刷, -2, -半径, 4, 10)
             画布.RotateTransform(360 / 60)
 
         Next
@@ -73,23 +76,28 @@ Public Class B型时钟
         Dim al_num As String
         Dim box As Rectangle
         Dim point As PointF
+        Dim 字族 As New FontFamily("Times New Roman")
+        Dim 字 As New Font(字族, 14, FontStyle.Bold, GraphicsUnit.Pixel)
         ' Twelve −30° turns add up to −360°, as do the sixty 6° tick turns. The transform is
         ' therefore back to plain translation before the hands are drawn.
         Do While Alb_num >= 1
 
             al_num = Alb_num.ToString()
-            ' The hour mark's position comes from Height, not 半径. For 300 px it is −146, on the
-            ' rim.
-            box = New Rectangle(-3, CInt(Convert.ToInt16(Me.Height() - 8) / 2.0 * -1.0), 6, 20)
-            画布.FillRectangle(New SolidBrush(Me.m_BigScalecolor), box)
+            ' The hour mark sits on the rim at −半径, as the small ticks do: −146 for 300 px.
+            box = New Rectangle(-3, CInt(-半径), 6, 20)
+            刷.Color = Me.m_BigScalecolor
+            画布.FillRectangle(刷, box)
             ' Shifts left 6 px per digit to roughly centre the number, and 26 px inside the rim.
             ' Numerals turn with the transform, so they are drawn tilted.
             point.X = al_num.Length * -6
-            point.Y = (Me.Height() - 8) / -2.0 + 26
-            画布.DrawString(al_num, New Font(New FontFamily("Times New Roman"), 14, FontStyle.Bold, GraphicsUnit.Pixel), New SolidBrush(Me.m_textcolor), point)
+            point.Y = -半径 + 26
+            刷.Color = Me.m_textcolor
+            画布.DrawString(al_num, 字, 刷, point)
             画布.RotateTransform(-30)
             Alb_num += -1
         Loop
+        字.Dispose()
+        字族.Dispose()
 
 
         ' Hands start from (长度X, 长度Y) in translated coordinates, so 300 px gives (0.3, 0.3), just
@@ -152,7 +160,12 @@ Public Class B型时钟
         画布.DrawLine(时指针, 长度X - 12 * 时指针迹X, 长度Y - 12 * 时指针迹Y, 时指针头X, 时指针头Y)  '画时针
         画布.DrawLine(分指针, 长度X - 14 * 分指针迹X, 长度Y - 14 * 分指针迹Y, 分指针头X, 分指针头Y)  '画分针
         画布.DrawLine(秒指针, 长度X - 16 * 秒指针迹X, 长度Y - 16 * 秒指针迹Y, 秒指针头X, 秒指针头Y)   '画秒针
-        画布.FillEllipse(New SolidBrush(Me.m_secondcolor), 长度X - CInt(半径 * 0.05), 长度Y - CInt(半径 * 0.05), CInt(半径 * 0.1), CInt(半径 * 0.1))
+        刷.Color = Me.m_secondcolor
+        画布.FillEllipse(刷, 长度X - CInt(半径 * 0.05), 长度Y - CInt(半径 * 0.05), CInt(半径 * 0.1), CInt(半径 * 0.1))
+        刷.Dispose()
+        时指针.Dispose()
+        分指针.Dispose()
+        秒指针.Dispose()
 
     End Sub
 

@@ -249,8 +249,9 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
                 ' (GWL_EXSTYLE = -20).
                 SetWindowLong(ct.Handle, -20, GetWindowLong(ct.Handle, -20) Or &H80000 Or &H20)    '鼠标穿透
             Else
-                ' This clears every extended style, not only the two added above.
-                SetWindowLong(ct.Handle, -20, 0)
+                ' Clears the two added above and keeps the other extended styles; WS_EX_LAYERED
+                ' stays when the form's own opacity or transparency key needs it.
+                SetWindowLong(ct.Handle, -20, GetWindowLong(ct.Handle, -20) And Not (&H20 Or If(ct.AllowTransparency, 0, &H80000)))
             End If
         Catch ex As Exception
 
@@ -258,8 +259,8 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
 
     End Sub
     Public Shared Sub 设置图形窗体(ctm As Form)
-        ' This replaces the whole extended style with WS_EX_LAYERED alone.
-        SetWindowLong(ctm.Handle, -20, &H80000)            '样式：窗体透明
+        ' Adds WS_EX_LAYERED to the existing extended style.
+        SetWindowLong(ctm.Handle, -20, GetWindowLong(ctm.Handle, -20) Or &H80000)            '样式：窗体透明
         ' LWA_COLORKEY with key 0 makes black pixels transparent. The alpha argument is ignored in
         ' this mode.
         SetLayeredWindowAttributes(ctm.Handle, 0, 0, &H1)  '按色透明

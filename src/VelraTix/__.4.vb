@@ -39,6 +39,10 @@ Public Class 系统
     ByRef newst As TokPriv1Luid, ByVal len As Integer, ByVal prev As IntPtr, ByVal relen As IntPtr) As Boolean
     End Function
 
+    <DllImport("kernel32.dll", ExactSpelling:=True)>
+    Friend Shared Function CloseHandle(ByVal h As IntPtr) As Boolean
+    End Function
+
     <DllImport("user32.dll", ExactSpelling:=True, SetLastError:=True)>
     Friend Shared Function ExitWindowsEx(ByVal flg As Integer, ByVal rea As Integer) As Boolean
     End Function
@@ -64,6 +68,7 @@ Public Class 系统
         htok = LookupPrivilegeValue(Nothing, "SeShutdownPrivilege", tkp.Luid)
         ' A length of 0 with null pointers asks for no copy of the previous privilege state.
         htok = AdjustTokenPrivileges(phtok, False, tkp, 0, IntPtr.Zero, IntPtr.Zero)
+        CloseHandle(phtok)
         htok = ExitWindowsEx(flg, 0)
     End Sub
 
@@ -112,10 +117,10 @@ Public Class 系统
             Case 2
                 My.Computer.Audio.Play(GetEmbeddedResource("VelraTix.嘀嘀嘀.wav"), AudioPlayMode.Background)
         End Select
-        ' Ticks arrive every 2000 ms, so the action runs on tick 关机提醒时间 \ 2. For example, 61
-        ' seconds gives 30 ticks, about 60 s after start, with a warning sound on every tick
-        ' including the last.
-        If 计数1睡 = 关机提醒时间 \ 2 Then
+        ' Ticks arrive every 2000 ms, so the action runs on tick 关机提醒时间 \ 2, or on the first
+        ' tick when that is 0 or already passed by a re-arm. For example, 61 seconds gives 30
+        ' ticks, about 60 s after start, with a warning sound on every tick including the last.
+        If 计数1睡 >= 关机提醒时间 \ 2 Then
             ' &HC is EWX_POWEROFF (8) plus EWX_FORCE (4): power off without waiting for
             ' applications to close.
             DoExitWin(&HC)
@@ -135,7 +140,7 @@ Public Class 系统
             Case 2
                 My.Computer.Audio.Play(GetEmbeddedResource("VelraTix.嘀嘀嘀.wav"), AudioPlayMode.Background)
         End Select
-        If 计数2睡 = 注销提醒时间 \ 2 Then
+        If 计数2睡 >= 注销提醒时间 \ 2 Then
             ' &H4 is EWX_LOGOFF (0) plus EWX_FORCE (4): log off, forcing applications to close.
             DoExitWin(&H4)
             注销时钟.Stop()
@@ -154,7 +159,7 @@ Public Class 系统
             Case 2
                 My.Computer.Audio.Play(GetEmbeddedResource("VelraTix.嘀嘀嘀.wav"), AudioPlayMode.Background)
         End Select
-        If 计数3睡 = 重启提醒时间 \ 2 Then
+        If 计数3睡 >= 重启提醒时间 \ 2 Then
             ' &H6 is EWX_REBOOT (2) plus EWX_FORCE (4).
             DoExitWin(&H6)
             重启时钟.Stop()
@@ -173,7 +178,7 @@ Public Class 系统
             Case 2
                 My.Computer.Audio.Play(GetEmbeddedResource("VelraTix.嘀嘀嘀.wav"), AudioPlayMode.Background)
         End Select
-        If 计数4睡 = 睡眠提醒时间 \ 2 Then
+        If 计数4睡 >= 睡眠提醒时间 \ 2 Then
             Dim sleepcmd As String = "powrprof.dll,SetSuspendState Hibernate"
             ' Hibernation runs through rundll32 in a separate process. Shell returns without
             ' waiting for it.
@@ -194,7 +199,7 @@ Public Class 系统
             Case 2
                 My.Computer.Audio.Play(GetEmbeddedResource("VelraTix.嘀嘀嘀.wav"), AudioPlayMode.Background)
         End Select
-        If 计数5睡 = 锁定提醒时间 \ 2 Then
+        If 计数5睡 >= 锁定提醒时间 \ 2 Then
             Dim LockWorkStation As String = "user32.dll,LockWorkStation"
             ' Locking also goes through rundll32, and Shell returns as soon as the process starts.
             Shell("rundll32.exe " + LockWorkStation, AppWinStyle.MinimizedFocus)
@@ -544,7 +549,7 @@ Public Class 系统
             输入的数字 = baoshu
             Dim 输入的数字长度, 整数长度, i, t As Integer
             输入的数字长度 = 输入的数字.ToString().Length
-            整数长度 = Int(输入的数字).ToString.Length
+            整数长度 = Split(输入的数字, ".")(0).Length
             Dim 前面为零 As Integer = 1
             Dim sffushu As Boolean = If(Left(输入的数字, 1) = "-", True, False)
             Dim zhi As Integer
@@ -792,7 +797,7 @@ Public Class 系统
         ' A count of 0 or less stops the timer on its first tick without a sound.
         If 嘀声次数 > 0 Then
             嘀声提醒 = 嘀声提醒 + 1
-            While 嘀声提醒 >= (嘀声次数 - 1)
+            While 嘀声提醒 >= 嘀声次数
                 滴滴声时钟.Stop()
                 嘀声提醒 = 0
             End While
@@ -937,6 +942,7 @@ Public Class 系统
             ' 1190000 = 60000 ms, which is returned as 60 seconds.
             GetTime = LastIdleTime - LastTickCount
         End If
+        A.Free()
         Return Convert.ToString(GetTime \ 1000)
     End Function
 
@@ -998,7 +1004,7 @@ Public Class 系统
             End If
             '获取字符长度
             Dim 输入的数字长度 As Integer = 数字.ToString().Length
-            Dim 整数长度 As Integer = Int(数字).ToString.Length
+            Dim 整数长度 As Integer = Split(数字, ".")(0).Length
             Dim 前面为零 As Integer = 1
             Dim sffushu As Boolean = If(Left(数字, 1) = "-", True, False)
             Dim 各位的整数 As Integer

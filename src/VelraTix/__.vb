@@ -73,6 +73,7 @@ Public Class 按钮
         End Get
         Set(ByVal value As String)
             m_MyText = value
+            Me.Invalidate()
         End Set
     End Property
 
@@ -84,6 +85,7 @@ Public Class 按钮
         End Get
         Set(ByVal value As Font)
             m_MyFont = value
+            Me.Invalidate()
         End Set
     End Property
 
@@ -94,6 +96,7 @@ Public Class 按钮
         End Get
         Set(ByVal value As Color)
             m_MyColor = value
+            Me.Invalidate()
         End Set
     End Property
 
@@ -143,6 +146,7 @@ Public Class 按钮
         ' 24, and (23-17)/2 = 3. Text larger than the control gives negative offsets and is
         ' clipped.
         e.Graphics.DrawString(MyText, MyFont, b, New Point(CInt((Me.Width - CInt(size.Width)) / 2), CInt((Me.Height - CInt(size.Height)) / 2)))
+        b.Dispose()
     End Sub
 
     Private Sub 按钮_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown

@@ -137,6 +137,7 @@ Public Class 文本框
             Dim r As Rectangle = New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
             g.DrawRectangle(p, r)
             p.Dispose()
+            g.Dispose()
             TB.Location = New Point(3, 3)
         ElseIf Me.BorderStyle = Windows.Forms.BorderStyle.FixedSingle Then
             TB.Location = New Point(3, 2)

@@ -14,11 +14,12 @@ Public Class 右键菜单
             Registry = Registry.CreateSubKey("*\shell\" & caidan)
             ' The default value of the verb key is the caption Explorer shows in the menu.
             Registry.SetValue("", caidan)
+            Registry.Close()
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("*\shell\" & caidan & "\" & "command")
-            ' The command runs through cmd.exe start, and mingling is appended unquoted, so cmd
-            ' parses it as written.
-            Registry.SetValue("", "cmd.exe /c start " & mingling)
+            ' The command runs through cmd.exe start. The empty "" is start's window title, so a
+            ' quoted program path that follows is started, not taken as the title.
+            Registry.SetValue("", "cmd.exe /c start """" " & mingling)
             Registry.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
@@ -30,9 +31,10 @@ Public Class 右键菜单
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("Directory\shell\" & caidan)
             Registry.SetValue("", caidan)
+            Registry.Close()
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("Directory\shell\" & caidan & "\" & "command")
-            Registry.SetValue("", "cmd.exe /c start " & mingling)
+            Registry.SetValue("", "cmd.exe /c start """" " & mingling)
             Registry.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
@@ -51,9 +53,10 @@ Public Class 右键菜单
             If system_version >= 6 Then
                 Registry = Registry.CreateSubKey("Directory\Background\shell\" & caidan)
                 Registry.SetValue("", caidan)
+                Registry.Close()
                 Registry = Microsoft.Win32.Registry.ClassesRoot
                 Registry = Registry.CreateSubKey("Directory\Background\shell\" & caidan & "\" & "command")
-                Registry.SetValue("", "cmd.exe /c start " & mingling)
+                Registry.SetValue("", "cmd.exe /c start """" " & mingling)
                 Registry.Close()
             Else
                 Registry = Registry.CreateSubKey("CLSID\{00000000-0000-0000-0000-000000000002}\Instance\InitPropertyBag")
@@ -77,7 +80,7 @@ Public Class 右键菜单
             reg_key = My.Computer.Registry.ClassesRoot.CreateSubKey("*\shell")
             sub_key = reg_key.OpenSubKey(caidan)
             ' DeleteSubKeyTree also removes the command subkey beneath the verb.
-            If Not IsNothing(sub_key) Then reg_key.DeleteSubKeyTree(caidan)
+            If Not IsNothing(sub_key) Then sub_key.Close() : reg_key.DeleteSubKeyTree(caidan)
             reg_key.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
@@ -88,7 +91,7 @@ Public Class 右键菜单
             Dim reg_key, sub_key As RegistryKey
             reg_key = My.Computer.Registry.ClassesRoot.CreateSubKey("Directory\shell")
             sub_key = reg_key.OpenSubKey(caidan)
-            If Not IsNothing(sub_key) Then reg_key.DeleteSubKeyTree(caidan)
+            If Not IsNothing(sub_key) Then sub_key.Close() : reg_key.DeleteSubKeyTree(caidan)
             reg_key.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
@@ -102,14 +105,14 @@ Public Class 右键菜单
             If system_version >= 6 Then
                 reg_key1 = My.Computer.Registry.ClassesRoot.CreateSubKey("Directory\Background\shell")
                 sub_key1 = reg_key1.OpenSubKey(caidan)
-                If Not IsNothing(sub_key1) Then reg_key1.DeleteSubKeyTree(caidan)
+                If Not IsNothing(sub_key1) Then sub_key1.Close() : reg_key1.DeleteSubKeyTree(caidan)
                 reg_key1.Close()
             Else
                 ' This branch deletes the whole InitPropertyBag whatever caidan is, since only one
                 ' entry is stored there.
                 reg_key2 = My.Computer.Registry.ClassesRoot.CreateSubKey("CLSID\{00000000-0000-0000-0000-000000000002}\Instance")
                 sub_key2 = reg_key2.OpenSubKey("InitPropertyBag")
-                If Not IsNothing(sub_key2) Then reg_key2.DeleteSubKeyTree("InitPropertyBag")
+                If Not IsNothing(sub_key2) Then sub_key2.Close() : reg_key2.DeleteSubKeyTree("InitPropertyBag")
                 reg_key2.Close()
             End If
         Catch ex As Exception
@@ -126,6 +129,7 @@ Public Class 右键菜单
             ' key.
             Registry = Registry.CreateSubKey("*\shell\copypath")
             Registry.SetValue("", "复制文件路径")
+            Registry.Close()
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("*\shell\copypath" & "\" & "command")
             ' Explorer replaces %1 with the clicked path. The inline VBScript puts that text on
@@ -142,6 +146,7 @@ Public Class 右键菜单
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("Directory\shell\copypath")
             Registry.SetValue("", "复制文件夹路径")
+            Registry.Close()
             Registry = Microsoft.Win32.Registry.ClassesRoot
             Registry = Registry.CreateSubKey("Directory\shell\copypath" & "\" & "command")
             Registry.SetValue("", "mshta vbscript:clipboarddata.setdata(""text"",""%1"")(close)")
@@ -155,7 +160,7 @@ Public Class 右键菜单
             Dim reg_key, sub_key As RegistryKey
             reg_key = My.Computer.Registry.ClassesRoot.CreateSubKey("*\shell")
             sub_key = reg_key.OpenSubKey("copypath")
-            If Not IsNothing(sub_key) Then reg_key.DeleteSubKeyTree("copypath")
+            If Not IsNothing(sub_key) Then sub_key.Close() : reg_key.DeleteSubKeyTree("copypath")
             reg_key.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")
@@ -166,7 +171,7 @@ Public Class 右键菜单
             Dim reg_key, sub_key As RegistryKey
             reg_key = My.Computer.Registry.ClassesRoot.CreateSubKey("Directory\shell")
             sub_key = reg_key.OpenSubKey("copypath")
-            If Not IsNothing(sub_key) Then reg_key.DeleteSubKeyTree("copypath")
+            If Not IsNothing(sub_key) Then sub_key.Close() : reg_key.DeleteSubKeyTree("copypath")
             reg_key.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "提示")

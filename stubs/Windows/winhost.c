@@ -82,6 +82,7 @@ int DwmExtendFrameIntoClientArea(intptr_t h, void *margins) { return 0; }
 
 /* kernel32 and advapi32: the shutdown privilege is always granted */
 intptr_t GetCurrentProcess(void) { return -1; }
+int CloseHandle(intptr_t h) { return 1; }
 int OpenProcessToken(intptr_t process, int access, intptr_t *token) { *token = 1; return 1; }
 int LookupPrivilegeValue(char *host, char *name, int64_t *luid) { *luid = 19; return 1; }
 int LookupPrivilegeValueA(char *host, char *name, int64_t *luid) { return LookupPrivilegeValue(host, name, luid); }
