@@ -90,7 +90,7 @@ Public Class 换皮肤
         MyBase.OnInvalidated(e)
         ' GetBorder spans -1 to Width and Height, so the Region is the full rectangle with no cut
         ' corner.
-        Me.Region = New Region(GetBorder())
+        程序辅助类.设置区域(Me, GetBorder())
     End Sub
     ''' <summary>
     ''' Only one of the three timers runs at a time, since all of them write tmpalpha.
@@ -146,7 +146,7 @@ Public Class 换皮肤
         Dim b As Rectangle = Me.ClientRectangle
         ' "/" yields a Double that is rounded to even when stored; for example, a 15-high image in
         ' the 30-high control gives (30 - 15) / 2 = 7.5, stored as 8.
-        Dim r As New Rectangle((Me.Width - img.Width) / 2, (Me.Height - img.Height) / 2, 16, 12)
+        Dim r As New Rectangle((Me.Width - img.Width) / 2, (Me.Height - img.Height) / 2, w, h)
         Dim img1 As Bitmap = New Bitmap(Me.Width, Me.Height)
         Dim g1 As Graphics = Graphics.FromImage(img1)
 
@@ -160,12 +160,17 @@ Public Class 换皮肤
         If mousestate = 1 Then
             r.Offset(-1, -1)
         End If
+        Dim 边框 As GraphicsPath = GetBorder()
         With g1
-            .FillPath(tmpBrush, GetBorder)
+            .FillPath(tmpBrush, 边框)
             .DrawImage(img, r)
         End With
 
         e.Graphics.DrawImage(img1, 0, 0)
+        边框.Dispose()
+        tmpBrush.Dispose()
+        g1.Dispose()
+        img1.Dispose()
     End Sub
 
     ''' <summary>

@@ -98,7 +98,7 @@ Public Class 设置按钮
     Protected Overrides Sub OnInvalidated(ByVal e As System.Windows.Forms.InvalidateEventArgs)
         MyBase.OnInvalidated(e)
         ' The region is rebuilt on every invalidation so it follows size changes.
-        Me.Region = New Region(GetBorder)
+        程序辅助类.设置区域(Me, GetBorder)
     End Sub
 
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
@@ -151,7 +151,7 @@ Public Class 设置按钮
         ' The icon is centred on the image size. A 13 wide image in the 34 wide control gives
         ' 10.5, which CInt rounds to even, 10.
         Dim drec As New Rectangle(CInt((Me.Width - img.Width) / 2), _
-                                  CInt((Me.Height - img.Height) / 2), 13, 13)
+                                  CInt((Me.Height - img.Height) / 2), w, h)
 
         Dim b As New Bitmap(Me.Width, Me.Height)
         Dim g As Graphics = Graphics.FromImage(b)
@@ -170,12 +170,17 @@ Public Class 设置按钮
 
         End If
 
+        Dim 边框 As Drawing2D.GraphicsPath = GetBorder()
         With g
-            .FillPath(brsh, GetBorder())
+            .FillPath(brsh, 边框)
             .DrawImage(img, drec)
         End With
 
         e.Graphics.DrawImage(b, 0, 0)
+        边框.Dispose()
+        brsh.Dispose()
+        g.Dispose()
+        b.Dispose()
 
     End Sub
 

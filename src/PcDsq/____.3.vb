@@ -11,7 +11,7 @@ Public Class 登录窗口
         MyBase.OnInvalidated(e)
         ' Rebuilt on every invalidation so the clipped outline of the borderless form follows its
         ' current size.
-        Me.Region = New Region(VelraTix.窗体.设置窗体菱角(Me, 3))
+        程序辅助类.设置区域(Me, VelraTix.窗体.设置窗体菱角(Me, 3))
     End Sub
 
     Private Sub 登录窗口_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -52,7 +52,7 @@ Public Class 关闭按钮
         MyBase.OnInvalidated(e)
         ' The path cuts a 3-pixel diagonal off the top-right corner. Rebuilding the Region on
         ' every invalidate keeps it matching the current size.
-        Me.Region = New Region(GetBorder())
+        程序辅助类.设置区域(Me, GetBorder())
     End Sub
     ''' <summary>
     ''' Only one fade timer runs at a time, since all three write tmpalpha.
@@ -117,12 +117,17 @@ Public Class 关闭按钮
         If mousestate = 1 Then
             r.Offset(-1, -1)
         End If
+        Dim 边框 As GraphicsPath = GetBorder()
         With g1
-            .FillPath(tmpBrush, GetBorder)
+            .FillPath(tmpBrush, 边框)
             .DrawImage(img, r)
         End With
 
         e.Graphics.DrawImage(img1, 0, 0)
+        边框.Dispose()
+        tmpBrush.Dispose()
+        g1.Dispose()
+        img1.Dispose()
     End Sub
 
 

@@ -96,7 +96,7 @@ Public Class 最小化按钮
 
         MyBase.OnInvalidated(e)
         ' Rebuilt on every invalidation so the region follows the current size.
-        Me.Region = New Region(GetBorder)
+        程序辅助类.设置区域(Me, GetBorder)
 
     End Sub
 
@@ -172,11 +172,16 @@ Public Class 最小化按钮
         If mousestate = 1 Then
             rect.Offset(-1, -1)
         End If
+        Dim 边框 As GraphicsPath = GetBorder()
         With g
-            .FillPath(myb, GetBorder)
+            .FillPath(myb, 边框)
             .DrawImage(img, rect)
         End With
         e.Graphics.DrawImage(bufImg, 0, 0)
+        边框.Dispose()
+        myb.Dispose()
+        g.Dispose()
+        bufImg.Dispose()
     End Sub
 
     ''' <summary>

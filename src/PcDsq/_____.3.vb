@@ -95,7 +95,9 @@ Public Class 程序辅助类
         ' CreateSubKey opens the key or creates it, so reading never fails on a missing key. An
         ' unset value passes Nothing to 解密.
         Dim RegText As RegistryKey = RegKey.CreateSubKey("Software\Dsq")
-        Return 解密(CStr(RegText.GetValue("DsName")))
+        Dim 值 As Object = RegText.GetValue("DsName")
+        RegText.Close()
+        Return 解密(CStr(值))
     End Function
     Public Shared Sub 写入密码(ByVal Pass As String)
         Dim RegKey As RegistryKey = Registry.CurrentUser
@@ -106,7 +108,9 @@ Public Class 程序辅助类
     Public Shared Function 读取密码() As String
         Dim RegKey As RegistryKey = Registry.CurrentUser
         Dim RegText As RegistryKey = RegKey.CreateSubKey("Software\Dsq")
-        Return 解密(CStr(RegText.GetValue("DsPass")))
+        Dim 值 As Object = RegText.GetValue("DsPass")
+        RegText.Close()
+        Return 解密(CStr(值))
     End Function
     Public Shared Function 每天定时剩余时间() As Integer
         Dim 每天定时_时间 As Date
@@ -180,6 +184,15 @@ Public Class 程序辅助类
         Catch ex As Exception
 
         End Try
+    End Sub
+    ''' <summary>
+    ''' Gives 控件 the region of 路径 and disposes the path and the region it replaces.
+    ''' </summary>
+    Public Shared Sub 设置区域(ByVal 控件 As Control, ByVal 路径 As Drawing2D.GraphicsPath)
+        Dim 旧区域 As Region = 控件.Region
+        控件.Region = New Region(路径)
+        路径.Dispose()
+        If 旧区域 IsNot Nothing Then 旧区域.Dispose()
     End Sub
     Public Shared Sub 生成配置文件(ByVal 程序当前目录 As String)
         Dim 配置文件路径 As String

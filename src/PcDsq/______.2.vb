@@ -10,7 +10,7 @@ Public Class 密码设置窗口
         MyBase.OnInvalidated(e)
         ' The region is rebuilt on every invalidation so the rounded outline follows the current
         ' size.
-        Me.Region = New Region(DirectCast(窗体.设置窗体菱角(Me, 3), System.Drawing.Drawing2D.GraphicsPath))
+        程序辅助类.设置区域(Me, 窗体.设置窗体菱角(Me, 3))
     End Sub
 
     Private Sub 密码设置窗口_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -4,7 +4,7 @@ Public Class 皮肤设置窗口
     Protected Overrides Sub OnInvalidated(ByVal e As System.Windows.Forms.InvalidateEventArgs)
         MyBase.OnInvalidated(e)
         ' The region is rebuilt on every invalidation so the borderless window keeps its shape.
-        Me.Region = New Region(VelraTix.窗体.设置窗体菱角(Me, 3))
+        程序辅助类.设置区域(Me, VelraTix.窗体.设置窗体菱角(Me, 3))
     End Sub
 
 

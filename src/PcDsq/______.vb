@@ -7,7 +7,7 @@ Public Class 修改命令窗口
 
     Protected Overrides Sub OnInvalidated(e As System.Windows.Forms.InvalidateEventArgs)
         MyBase.OnInvalidated(e)
-        Me.Region = New Region(VelraTix.窗体.设置窗体菱角(Me, 3))
+        程序辅助类.设置区域(Me, VelraTix.窗体.设置窗体菱角(Me, 3))
     End Sub
 
     Private Sub 修改命令窗口_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
@@ -49,10 +49,11 @@ Public Class 修改命令窗口
         End If
 
         Try
-            If System.IO.File.Exists(xtlj & aa1 & ".lnk") = True Then
+            ' The old shortcut goes only once the new one is made, and not when both have one name.
+            VelraTix.程序.指定目录快捷方式(newcmd, xtlj, Application.ExecutablePath)
+            If System.IO.File.Exists(xtlj & aa1 & ".lnk") = True And LCase(aa1) <> LCase(newcmd) Then
                 System.IO.File.Delete(xtlj & aa1 & ".lnk")
             End If
-            VelraTix.程序.指定目录快捷方式(newcmd, xtlj, Application.ExecutablePath)
             ' The keyword is saved only after the shortcut call returns; an exception skips saving
             ' and the settings window update.
             VelraTix.程序.写INI("系统配置", "程序运行命令", VelraTix.密法.加密(新命令文本框.Text, 888), 配置文件路径)
