@@ -226,8 +226,9 @@ Public Class 库Tests
                 调用(目标, "OnPaint", New PaintEventArgs(g, 目标.ClientRectangle))
             End Using
             Dim 颜色 As New HashSet(Of Integer)
-            For x As Integer = 0 To 图.Width - 1 Step 3
-                For y As Integer = 0 To 图.Height - 1 Step 3
+            ' Every pixel: where the hour hand lies under the minute hand, only slivers stay red.
+            For x As Integer = 0 To 图.Width - 1
+                For y As Integer = 0 To 图.Height - 1
                     颜色.Add(图.GetPixel(x, y).ToArgb())
                 Next
             Next

@@ -9,11 +9,13 @@ Public Class 程序辅助类Tests
     <Fact>
     Public Sub 弹出消息_朗读并居中()
         Dim 窗口 As Form = 前台窗口(New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 400, 300)})
-        Dim 消息框 As Rectangle
+        ' The box itself is kept and read once closed: in a loaded run the first ticks come in one
+        ' batch, this timer's before the one that moves the box.
+        Dim 消息框 As Form = Nothing
         Dim 时钟 As New Timer With {.Interval = 50}
         AddHandler 时钟.Tick, Sub()
                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                    If f.GetType().Name = "MessageBoxForm" Then 消息框 = f.Bounds
+                                    If f.GetType().Name = "MessageBoxForm" Then 消息框 = f
                                 Next
                             End Sub
         时钟.Start()
