@@ -235,7 +235,7 @@ Public Class 库Tests
             Assert.Contains(Color.Red.ToArgb(), 颜色)
             Assert.True(颜色.Count > 3)
         Next
-        ' Taller than wide: the twelve o'clock mark sits on the dial's rim, 4 px inside the side.
+        ' Taller than wide: the twelve o'clock mark starts on the dial's rim, y = 200 - 146 = 54.
         Dim 高钟 As New B型时钟 With {.Size = New Size(300, 400)}
         Dim 高图 As New Bitmap(300, 400)
         Using g As Graphics = Graphics.FromImage(高图)
