@@ -34,10 +34,10 @@ Public Class 修改命令窗口
             xtlj = "C:\Windows\SysNative\"
         End If
 
-        Dim aa1, newcmd As String
+        Dim 原命令, newcmd As String
         ' The same 888 is passed to 加密 below; the two must stay equal or the stored keyword cannot
         ' be read back.
-        aa1 = VelraTix.密法.解密(VelraTix.程序.读INI("系统配置", "程序运行命令", "", 配置文件路径), 888)
+        原命令 = VelraTix.密法.解密(VelraTix.程序.读INI("系统配置", "程序运行命令", "", 配置文件路径), 888)
         newcmd = 新命令文本框.Text
         Dim cjdmp As String = Application.StartupPath & "\" & My.Application.Info.AssemblyName & ".exe"
 
@@ -51,8 +51,8 @@ Public Class 修改命令窗口
         Try
             ' The old shortcut goes only once the new one is made, and not when both have one name.
             VelraTix.程序.指定目录快捷方式(newcmd, xtlj, Application.ExecutablePath)
-            If System.IO.File.Exists(xtlj & aa1 & ".lnk") = True And LCase(aa1) <> LCase(newcmd) Then
-                System.IO.File.Delete(xtlj & aa1 & ".lnk")
+            If System.IO.File.Exists(xtlj & 原命令 & ".lnk") = True And LCase(原命令) <> LCase(newcmd) Then
+                System.IO.File.Delete(xtlj & 原命令 & ".lnk")
             End If
             ' The keyword is saved only after the shortcut call returns; an exception skips saving
             ' and the settings window update.
@@ -71,7 +71,7 @@ Public Class 修改命令窗口
         Close()
     End Sub
 
-    Private Sub TextBox1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles 新命令文本框.TextBox.KeyPress
+    Private Sub 新命令文本框_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles 新命令文本框.TextBox.KeyPress
         KeyAscii = Asc(e.KeyChar)
         If (KeyAscii < 65 Or (KeyAscii > 90 And KeyAscii < 97) _
             Or KeyAscii > 122) And KeyAscii <> 8 Then e.Handled = True

@@ -28,7 +28,7 @@ Public Class 密码设置窗口
         Me.BackgroundImage = Bitmap.FromFile(IO.Path.Combine(Application.StartupPath, "背景", 读INI("系统配置", "窗口皮肤", "", 配置文件路径)))
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 确定按钮.Click
+    Private Sub 确定按钮_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 确定按钮.Click
         ' Checks run in order and stop at the first failure, clearing only the box that was wrong.
         If 原用户名框.Text <> 原名称 Then
             原用户名框.Text = ""

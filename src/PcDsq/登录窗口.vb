@@ -5,7 +5,7 @@ Public Class 登录窗口
     ''' <summary>
     ''' Count of failed attempts; starts at 0 and is never reset.
     ''' </summary>
-    Private r As Integer
+    Private 失败次数 As Integer
     Protected Overrides Sub OnInvalidated(ByVal e As System.Windows.Forms.InvalidateEventArgs)
 
         MyBase.OnInvalidated(e)
@@ -27,11 +27,11 @@ Public Class 登录窗口
         VelraTix.窗体.鼠标任意位置拖动窗体(Me, True)
     End Sub
     ''' 登录系统 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles 登录按钮.Click
+    Private Sub 登录按钮_Click(sender As System.Object, e As System.EventArgs) Handles 登录按钮.Click
         登录系统()
     End Sub
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles 取消按钮.Click
+    Private Sub 取消按钮_Click(sender As System.Object, e As System.EventArgs) Handles 取消按钮.Click
         Me.Close()
     End Sub
 
@@ -42,39 +42,40 @@ Public Class 登录窗口
         Dim xmPass As String
         xmPass = 程序辅助类.读取密码()
 
-        ' Only failed input reaches the checks below. With r = 0 the first message offers 3 more
-        ' chances. After three failures r is 3, so the fourth failure takes the 3 - r < 1 branch.
+        ' Only failed input reaches the checks below. With 失败次数 = 0 the first message offers 3
+        ' more chances. After three failures it is 3, so the fourth failure takes the 3 - 失败次数 < 1
+        ' branch.
         If 原用户名框.Text = xmName And 原始密码框.Text = xmPass Then
             Me.Close()
             主窗口.Visible = True
-        ElseIf 3 - r < 1 Then
+        ElseIf 3 - 失败次数 < 1 Then
 
             程序辅助类.弹出消息(" 4次输入用户名或密码错误,登录失败！")
             原用户名框.Text = ""
             原始密码框.Text = ""
             ' This hides the form instead of closing it, so FormClosed does not clear the boxes,
-            ' which is why they are cleared just above. r is not incremented here.
+            ' which is why they are cleared just above. 失败次数 is not incremented here.
             Me.Hide()
         ElseIf 原用户名框.Text <> xmName And 原始密码框.Text <> xmPass Then
 
-            程序辅助类.弹出消息("用户名和密码都是错误的，您还有 " & 3 - r & " 次机会重新输入。")
+            程序辅助类.弹出消息("用户名和密码都是错误的，您还有 " & 3 - 失败次数 & " 次机会重新输入。")
             原用户名框.Text = ""
             原始密码框.Text = ""
             原用户名框.Focus()
-            r = r + 1
+            失败次数 = 失败次数 + 1
         ElseIf 原用户名框.Text <> xmName Then
-            程序辅助类.弹出消息("用户名错误，您还有 " & 3 - r & " 次机会重新输入。")
+            程序辅助类.弹出消息("用户名错误，您还有 " & 3 - 失败次数 & " 次机会重新输入。")
             原用户名框.Text = ""
             原用户名框.Focus()
-            r = r + 1
+            失败次数 = 失败次数 + 1
         ElseIf 原始密码框.Text <> xmPass Then
-            程序辅助类.弹出消息("密码错误，您还有 " & 3 - r & " 次机会重新输入。")
+            程序辅助类.弹出消息("密码错误，您还有 " & 3 - 失败次数 & " 次机会重新输入。")
             原始密码框.Text = ""
             原始密码框.Focus()
-            r = r + 1
+            失败次数 = 失败次数 + 1
         End If
-        ' On success r is returned unchanged.
-        Return r
+        ' On success 失败次数 is returned unchanged.
+        Return 失败次数
     End Function
 
 
@@ -85,8 +86,8 @@ Public Class 登录窗口
         osk.kjjb = 原始密码框.TextBox.Handle    '键盘绑定控件
         osk.zfcd = 16
         Dim 屏幕坐标 As New RECT
-        Dim LjqID As Integer = GetForegroundWindow()
-        GetWindowRect(LjqID, 屏幕坐标)
+        Dim hwnd As Integer = GetForegroundWindow()
+        GetWindowRect(hwnd, 屏幕坐标)
         ' Position is the foreground window's top-left plus the password box's location, shifted
         ' 10 right and 5 down.
         VelraTix.窗体.在文本框附近B(屏幕坐标.Left + 原始密码框.Location.X + 10, 屏幕坐标.Top + 原始密码框.Location.Y + 5, 原始密码框.Width, 原始密码框.Height)

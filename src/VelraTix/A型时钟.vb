@@ -224,7 +224,7 @@ Public Class A型时钟
         Return CInt(radius * Math.Sin(ele))
     End Function
 
-    Private Sub Clock_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub A型时钟_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Timer1.Start()
         ' Paints at once instead of waiting for the first tick.
         Me.PictureBox1.Refresh()

@@ -29,7 +29,7 @@ Public Class B型时钟
     ''' <summary>
     ''' Invalidate queues a repaint rather than painting inside the tick.
     ''' </summary>
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Invalidate()
     End Sub
 
@@ -40,7 +40,7 @@ Public Class B型时钟
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
     End Sub
 
-    Private Sub myClock_Paint1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub B型时钟_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
         表盘宽 = Me.ClientSize.Width
         表盘高 = Me.ClientSize.Height
