@@ -39,7 +39,6 @@ Public Class 修改命令窗口
         ' be read back.
         原命令 = VelraTix.密法.解密(VelraTix.程序.读INI("系统配置", "程序运行命令", "", 配置文件路径), 888)
         newcmd = 新命令文本框.Text
-        Dim cjdmp As String = Application.StartupPath & "\" & My.Application.Info.AssemblyName & ".exe"
 
         ' Empty input returns before the old shortcut is touched.
         If newcmd = "" Then

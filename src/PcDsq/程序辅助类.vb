@@ -126,10 +126,7 @@ Public Class 程序辅助类
             每天定时_时间 = CDate(Now.ToString("yyyy/M/d"))
         End If
         Dim 每天定时_当天 As String = CStr(每天定时_时间) & " " & 每天定时数组(1)
-        Dim daysBetween As Integer
-        ' This is a difference in seconds, despite the variable name.
-        daysBetween = CInt(DateDiff("s", Now, 每天定时_当天))
-        Return daysBetween
+        Return CInt(DateDiff("s", Now, 每天定时_当天))
     End Function
     Public Shared Function 每次间隔剩余时间() As Integer
         Dim 每次间隔数组() As String = Split(VelraTix.程序.读INI("系统配置", "每次间隔", "", 配置文件路径), "|")

@@ -38,7 +38,6 @@ Public Class 字体
 
             'access the font
             Dim families As FontFamily() = fontcollection.Families
-            Dim fontname As String = families(0).Name
             Return New Font(families(0), 字体大小, 字体样式, 字号单位)
         Catch ex As Exception
             Return New Font("宋体", 9, FontStyle.Regular, GraphicsUnit.Point)

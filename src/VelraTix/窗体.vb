@@ -22,8 +22,6 @@ Public Class 窗体
         Public Top As Integer
         Public Right As Integer
         Public Bottom As Integer
-        Public Left_Renamed As Integer
-        Public Right_Renamed As Integer
     End Structure
 
     ''' <summary>
@@ -211,7 +209,7 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
     End Function
     Private Shared Function 存在属性(CT As Control, 属性名称 As String) As Boolean
         Try
-            Dim [CType], oTypePTY As Type
+            Dim [CType] As Type
             Dim ctlPTY As PropertyInfo
             [CType] = CT.GetType() '获取控件 的类
             For Each ctlPTY In [CType].GetProperties '获取控件在类里面的所有共有属性
@@ -268,10 +266,9 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
 
     Public Shared Sub 设置水印文本(wbk As TextBox, ts As String)
         Try
-            Dim xt As New 系统
             ' The first dotted part of 系统.版本 must parse as an integer. Any exception is swallowed
             ' and leaves the text box unchanged.
-            Dim xtv As Integer = Split(xt.版本, ".")(0)
+            Dim xtv As Integer = Split(系统.版本, ".")(0)
 
             ' EM_SETCUEBANNER is sent only when that major version is 6 or more.
             If xtv >= 6 Then SendMessage(wbk.Handle, &H1501, 0, ts)
@@ -280,8 +277,7 @@ ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
     End Sub
     Public Shared Sub 清除水印文本(wbk As TextBox)
         Try
-            Dim xt As New 系统
-            Dim xtv As Integer = Split(xt.版本, ".")(0)
+            Dim xtv As Integer = Split(系统.版本, ".")(0)
 
             If xtv >= 6 Then SendMessage(wbk.Handle, &H1501, 0, String.Empty)
         Catch ex As Exception

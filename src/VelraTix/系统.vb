@@ -57,7 +57,7 @@ Public Class 系统
         Dim phtok As IntPtr = IntPtr.Zero
         ' &H20 Or &H8 is TOKEN_ADJUST_PRIVILEGES plus TOKEN_QUERY, the access
         ' AdjustTokenPrivileges needs on this token.
-        Dim htok As Boolean = OpenProcessToken(h, &H20 Or &H8, phtok)
+        OpenProcessToken(h, &H20 Or &H8, phtok)
         Dim tkp As TokPriv1Luid
         tkp.Count = 1
         tkp.Luid = 0
@@ -65,11 +65,11 @@ Public Class 系统
         tkp.Attr = &H2
         ' LookupPrivilegeValue fills tkp.Luid in place. It must run before AdjustTokenPrivileges,
         ' which would otherwise receive a zero LUID.
-        htok = LookupPrivilegeValue(Nothing, "SeShutdownPrivilege", tkp.Luid)
+        LookupPrivilegeValue(Nothing, "SeShutdownPrivilege", tkp.Luid)
         ' A length of 0 with null pointers asks for no copy of the previous privilege state.
-        htok = AdjustTokenPrivileges(phtok, False, tkp, 0, IntPtr.Zero, IntPtr.Zero)
+        AdjustTokenPrivileges(phtok, False, tkp, 0, IntPtr.Zero, IntPtr.Zero)
         CloseHandle(phtok)
-        htok = ExitWindowsEx(flg, 0)
+        ExitWindowsEx(flg, 0)
     End Sub
 
 #Region "清理内存"
@@ -547,7 +547,7 @@ Public Class 系统
         Try
             Dim 输入的数字 As String
             输入的数字 = baoshu
-            Dim 输入的数字长度, 整数长度, i, t As Integer
+            Dim 输入的数字长度, 整数长度, i As Integer
             输入的数字长度 = 输入的数字.ToString().Length
             整数长度 = Split(输入的数字, ".")(0).Length
             Dim 前面为零 As Integer = 1
@@ -774,8 +774,7 @@ Public Class 系统
     Private Shared Function GetEmbeddedResource(ByVal strname As String) As System.IO.Stream
         ' GetManifestResourceStream returns Nothing when no resource has this exact name, which
         ' must include the root namespace, as in "VelraTix.当声.wav".
-        Dim sm As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(strname)
-        Return sm
+        Return Assembly.GetExecutingAssembly.GetManifestResourceStream(strname)
     End Function
 #End Region
 #End Region
@@ -943,7 +942,7 @@ Public Class 系统
             GetTime = LastIdleTime - LastTickCount
         End If
         A.Free()
-        Return Convert.ToString(GetTime \ 1000)
+        Return GetTime \ 1000
     End Function
 
     Private Structure LASTINPUTINFO
