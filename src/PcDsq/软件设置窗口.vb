@@ -2,7 +2,7 @@ Namespace PcDsq
 Public Class 软件设置窗口
     Protected Overrides Sub OnInvalidated(ByVal e As System.Windows.Forms.InvalidateEventArgs)
         MyBase.OnInvalidated(e)
-        Me.Region = New Region(VelraTix.窗体.设置窗体菱角(Me, 3))
+        程序辅助类.设置区域(Me, VelraTix.窗体.设置窗体菱角(Me, 3))
     End Sub
 
     Private Sub 软件设置窗口_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
